@@ -1,0 +1,116 @@
+Public Class Form1
+
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        Dim scanString As String, addLine As Integer
+        scanString = InputBox("Scan code:")
+
+        If scanString = "" Then
+            Exit Sub
+        End If
+
+        addLine = 1
+
+        For Each row As DataGridViewRow In DataGridView1.Rows
+            If Not row.IsNewRow Then
+                ' Every row with this barcode is raised, so duplicate rows each gain one.
+                If row.Cells(0).Value.ToString = scanString Then
+                    row.Cells(1).Value += 1
+                    addLine = 2
+                End If
+            End If
+        Next
+
+        If addLine = 1 Then
+            DataGridView1.Rows.Add(scanString, 1, vbNull)
+        End If
+
+        ' Reopens the prompt after every scan, so scanning continues until an empty entry or
+        ' Cancel ends it at the check above.
+        Button1.PerformClick()
+
+    End Sub
+
+    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
+        subExportDGVToCSV("C:\stocktake.csv", Me.DataGridView1, True, ",")
+    End Sub
+
+    Private Sub subExportDGVToCSV(ByVal strExportFileName As String, _
+        ByVal DataGridView As System.Windows.Forms.DataGridView, _
+        Optional ByVal blnWriteColumnHeaderNames As Boolean = False, _
+        Optional ByVal strDelimiterType As String = ",")
+
+        ' Overwrites any existing file.
+        Dim strStreamWriter As IO.StreamWriter = IO.File.CreateText(strExportFileName)
+        Dim strDelimeter As String = strDelimiterType
+        Dim strColIndex As Integer
+        Dim strRowIndex As Integer
+        Dim strTextOutput As String
+        Dim strRowCount As Integer
+        Dim strColumnCount As Integer
+
+        ' Includes the grid's empty new row, which exports as ",,".
+        strRowCount = DataGridView.Rows.Count - 1
+        strColumnCount = DataGridView.Columns.Count - 1
+        strTextOutput = ""
+
+        If blnWriteColumnHeaderNames = True Then
+            For strColIndex = 0 To strColumnCount
+                strTextOutput += Replace(DataGridView.Columns(strColIndex).Name, strDelimeter, "") & IIf(strColIndex < strColumnCount, strDelimeter, "")
+            Next
+            strStreamWriter.WriteLine(strTextOutput)
+        End If
+
+        For strRowIndex = 0 To strRowCount
+            strTextOutput = ""
+            For strColIndex = 0 To strColumnCount
+                ' Delimiters are removed rather than quoted, so "A,1" is saved as "A1".
+                strTextOutput += Replace(DataGridView.Rows(strRowIndex).Cells(strColIndex).Value, strDelimeter, "") & IIf(strColIndex < strColumnCount, strDelimeter, "")
+            Next
+            strStreamWriter.WriteLine(strTextOutput)
+        Next
+        strStreamWriter.Close()
+        MsgBox("Done! Saved to C:\stocktake.csv")
+    End Sub
+
+    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+
+    End Sub
+
+    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
+        End
+    End Sub
+
+    Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
+
+        Dim csvPath As String = "c:\stocktake.csv", rowData() As String, rowString As String = ""
+        Dim re As IO.StreamReader
+
+        If IO.File.Exists(csvPath) Then
+            re = New IO.StreamReader(csvPath)
+
+            Do While re.Peek() <> -1
+                rowString = re.ReadLine()
+                ' Skips the header line the export writes and the ",," line it writes for the
+                ' grid's empty new row.
+                If rowString <> "Barcode,Qty,Bay" And rowString <> ",," Then
+                    rowData = Split(rowString, ",")
+                    ' Fields fill Barcode, Qty and Bay in order. Rows are appended, so loading
+                    ' twice duplicates them.
+                    DataGridView1.Rows.Add(rowData)
+                End If
+            Loop
+
+            re.Close()
+        Else
+
+            MsgBox("File Does Not Exist")
+
+        End If
+
+    End Sub
+
+    Private Sub DataGridView1_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
+
+    End Sub
+
+End Class
