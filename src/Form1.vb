@@ -82,7 +82,7 @@ Public Class Form1
 
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
 
-        Dim csvPath As String = "c:\stocktake.csv", rowData() As String, rowString As String = ""
+        Dim csvPath As String = "C:\stocktake.csv", rowData() As String, rowString As String = ""
         Dim re As IO.StreamReader
 
         If IO.File.Exists(csvPath) Then
