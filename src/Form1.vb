@@ -21,7 +21,7 @@ Public Class Form1
         Next
 
         If addLine = 1 Then
-            DataGridView1.Rows.Add(scanString, 1, vbNull)
+            DataGridView1.Rows.Add(scanString, 1, Nothing)
         End If
 
         ' Reopens the prompt after every scan, so scanning continues until an empty entry or
