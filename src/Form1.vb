@@ -13,7 +13,7 @@ Public Class Form1
         For Each row As DataGridViewRow In DataGridView1.Rows
             If Not row.IsNewRow Then
                 ' Every row with this barcode is raised, so duplicate rows each gain one.
-                If row.Cells(0).Value.ToString = scanString Then
+                If row.Cells(0).Value?.ToString = scanString Then
                     row.Cells(1).Value += 1
                     addLine = 2
                 End If

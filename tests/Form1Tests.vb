@@ -71,8 +71,9 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub ScanCountsEachCodeUntilAnEmptyEntry()
+        CType(form.Controls("DataGridView1"), DataGridView).Rows.Add(Nothing, 5, Nothing) ' entered by hand, no barcode
         Assert.Empty(Click("Button1", "A", "B", "A", ""))
-        Assert.Equal({"A,2,", "B,1,"}, GridRows())
+        Assert.Equal({",5,", "A,2,", "B,1,"}, GridRows())
     End Sub
 
     <Fact>
