@@ -24,9 +24,9 @@ Public Class Form1
             DataGridView1.Rows.Add(scanString, 1, Nothing)
         End If
 
-        ' Reopens the prompt after every scan, so scanning continues until an empty entry or
-        ' Cancel ends it at the check above.
-        Button1.PerformClick()
+        ' Reopens the prompt after every scan, once this click has returned, so scanning continues
+        ' until an empty entry or Cancel ends it at the check above.
+        BeginInvoke(New MethodInvoker(AddressOf Button1.PerformClick))
 
     End Sub
 

@@ -6,6 +6,8 @@ Public Class Form1Tests
     Private ReadOnly startFolder As String = Environment.CurrentDirectory
     Private ReadOnly workFolder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly form As New WindowsApplication1.Form1()
+    ' The most scan clicks seen on the stack at once while a prompt is open.
+    Private deepestScan As Integer
 
     ' Under Mono, "C:\stocktake.csv" is a file of that name in the working folder.
     Public Sub New()
@@ -20,8 +22,9 @@ Public Class Form1Tests
         Directory.Delete(workFolder, True)
     End Sub
 
-    ' Clicks the button; an InputBox gets the next entry and OK, a message is closed and its text
-    ' returned, and so is "unanswered prompt" for an InputBox when the entries have run out.
+    ' Clicks the button and runs what the click queues; an InputBox gets the next entry and OK, a
+    ' message is closed and its text returned, and so is "unanswered prompt" for an InputBox when the
+    ' entries have run out.
     Private Function Click(buttonName As String, ParamArray entries() As String) As List(Of String)
         Dim seen As New List(Of String), pending As New Queue(Of String)(entries)
         Dim handled As New HashSet(Of Form), timer As New Timer With {.Interval = 20}
@@ -38,12 +41,14 @@ Public Class Form1Tests
                     seen.Add("unanswered prompt")
                     dialog.Close()
                 Else
+                    deepestScan = Math.Max(deepestScan, New Diagnostics.StackTrace().GetFrames().Count(Function(f) f.GetMethod().Name = "Button1_Click"))
                     input.Text = pending.Dequeue()
                     dialog.AcceptButton.PerformClick()
                 End If
             End Sub
         timer.Start()
         CType(form.Controls(buttonName), Button).PerformClick()
+        Application.DoEvents()
         timer.Dispose()
         Return seen
     End Function
@@ -74,6 +79,7 @@ Public Class Form1Tests
         CType(form.Controls("DataGridView1"), DataGridView).Rows.Add(Nothing, 5, Nothing) ' entered by hand, no barcode
         Assert.Empty(Click("Button1", "A", "B", "A", ""))
         Assert.Equal({",5,", "A,2,", "B,1,"}, GridRows())
+        Assert.Equal(1, deepestScan)
     End Sub
 
     <Fact>
