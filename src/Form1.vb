@@ -31,7 +31,11 @@ Public Class Form1
     End Sub
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
-        subExportDGVToCSV("C:\stocktake.csv", Me.DataGridView1, True, ",")
+        Try
+            subExportDGVToCSV("C:\stocktake.csv", Me.DataGridView1, True, ",")
+        Catch ex As UnauthorizedAccessException
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Private Sub subExportDGVToCSV(ByVal strExportFileName As String, _

@@ -89,6 +89,15 @@ Public Class Form1Tests
         Assert.Equal({"Barcode,Qty,Bay", "A,2,", "B,1,", ",,"}, File.ReadAllLines("C:\stocktake.csv"))
     End Sub
 
+    ' A folder in the file's place denies the write, as the root of C: does a user without admin rights.
+    <Fact>
+    Public Sub SaveThatIsDeniedSaysSoAndKeepsTheRows()
+        Directory.CreateDirectory("C:\stocktake.csv")
+        Click("Button1", "A", "")
+        Assert.Contains("denied", Assert.Single(Click("Button2")))
+        Assert.Equal({"A,1,"}, GridRows())
+    End Sub
+
     <Fact>
     Public Sub LoadAppendsTheSavedRows()
         Click("Button1", "A", "B", "A", "")
