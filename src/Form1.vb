@@ -45,7 +45,6 @@ Public Class Form1
 
         ' Overwrites any existing file.
         Dim strStreamWriter As IO.StreamWriter = IO.File.CreateText(strExportFileName)
-        Dim strDelimeter As String = strDelimiterType
         Dim strColIndex As Integer
         Dim strRowIndex As Integer
         Dim strTextOutput As String
@@ -59,7 +58,7 @@ Public Class Form1
 
         If blnWriteColumnHeaderNames = True Then
             For strColIndex = 0 To strColumnCount
-                strTextOutput += Replace(DataGridView.Columns(strColIndex).Name, strDelimeter, "") & IIf(strColIndex < strColumnCount, strDelimeter, "")
+                strTextOutput += Replace(DataGridView.Columns(strColIndex).Name, strDelimiterType, "") & IIf(strColIndex < strColumnCount, strDelimiterType, "")
             Next
             strStreamWriter.WriteLine(strTextOutput)
         End If
@@ -68,7 +67,7 @@ Public Class Form1
             strTextOutput = ""
             For strColIndex = 0 To strColumnCount
                 ' Delimiters are removed rather than quoted, so "A,1" is saved as "A1".
-                strTextOutput += Replace(DataGridView.Rows(strRowIndex).Cells(strColIndex).Value, strDelimeter, "") & IIf(strColIndex < strColumnCount, strDelimeter, "")
+                strTextOutput += Replace(DataGridView.Rows(strRowIndex).Cells(strColIndex).Value, strDelimiterType, "") & IIf(strColIndex < strColumnCount, strDelimiterType, "")
             Next
             strStreamWriter.WriteLine(strTextOutput)
         Next
