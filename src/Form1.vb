@@ -44,34 +44,34 @@ Public Class Form1
         Optional ByVal strDelimiterType As String = ",")
 
         ' Overwrites any existing file.
-        Dim strStreamWriter As IO.StreamWriter = IO.File.CreateText(strExportFileName)
-        Dim strColIndex As Integer
-        Dim strRowIndex As Integer
+        Dim objStreamWriter As IO.StreamWriter = IO.File.CreateText(strExportFileName)
+        Dim intColIndex As Integer
+        Dim intRowIndex As Integer
         Dim strTextOutput As String
-        Dim strRowCount As Integer
-        Dim strColumnCount As Integer
+        Dim intRowCount As Integer
+        Dim intColumnCount As Integer
 
         ' Includes the grid's empty new row, which exports as ",,".
-        strRowCount = DataGridView.Rows.Count - 1
-        strColumnCount = DataGridView.Columns.Count - 1
+        intRowCount = DataGridView.Rows.Count - 1
+        intColumnCount = DataGridView.Columns.Count - 1
         strTextOutput = ""
 
         If blnWriteColumnHeaderNames = True Then
-            For strColIndex = 0 To strColumnCount
-                strTextOutput += Replace(DataGridView.Columns(strColIndex).Name, strDelimiterType, "") & IIf(strColIndex < strColumnCount, strDelimiterType, "")
+            For intColIndex = 0 To intColumnCount
+                strTextOutput += Replace(DataGridView.Columns(intColIndex).Name, strDelimiterType, "") & IIf(intColIndex < intColumnCount, strDelimiterType, "")
             Next
-            strStreamWriter.WriteLine(strTextOutput)
+            objStreamWriter.WriteLine(strTextOutput)
         End If
 
-        For strRowIndex = 0 To strRowCount
+        For intRowIndex = 0 To intRowCount
             strTextOutput = ""
-            For strColIndex = 0 To strColumnCount
+            For intColIndex = 0 To intColumnCount
                 ' Delimiters are removed rather than quoted, so "A,1" is saved as "A1".
-                strTextOutput += Replace(DataGridView.Rows(strRowIndex).Cells(strColIndex).Value, strDelimiterType, "") & IIf(strColIndex < strColumnCount, strDelimiterType, "")
+                strTextOutput += Replace(DataGridView.Rows(intRowIndex).Cells(intColIndex).Value, strDelimiterType, "") & IIf(intColIndex < intColumnCount, strDelimiterType, "")
             Next
-            strStreamWriter.WriteLine(strTextOutput)
+            objStreamWriter.WriteLine(strTextOutput)
         Next
-        strStreamWriter.Close()
+        objStreamWriter.Close()
         MsgBox("Done! Saved to C:\stocktake.csv")
     End Sub
 
